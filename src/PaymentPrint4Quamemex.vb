@@ -1,0 +1,6 @@
+''' <summary>
+''' Bands and controls come from InitializeComponent; change them through the Report Designer.
+''' </summary>
+Public Class PaymentPrint4Quamemex
+
+End Class

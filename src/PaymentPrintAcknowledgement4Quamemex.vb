@@ -1,0 +1,8 @@
+Imports DevExpress.XtraReports.UI
+
+''' <summary>
+''' Layout lives in the designer part; header and detail column widths must match.
+''' </summary>
+Public Class PaymentPrintAcknowledgement4Quamemex
+
+End Class
