@@ -5,4 +5,9 @@ Imports DevExpress.XtraReports.UI
 ''' </summary>
 Public Class PaymentPrintAcknowledgement4Quamemex
 
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
+
 End Class

@@ -46,7 +46,7 @@ Public Class Quamemex
         End Set
     End Property
 
-    Public Property TerminalNumber() As Integer
+    Public Property TerminalNumber() As Integer Implements IPaymentPrint.TerminalNumber
         Get
             Return Print_TerminalNumber
         End Get
@@ -55,7 +55,7 @@ Public Class Quamemex
         End Set
     End Property
 
-    Public Property TransactionDate() As Date
+    Public Property TransactionDate() As Date Implements IPaymentPrint.TransactionDate
         Get
             Return Print_TransactionDate
         End Get
@@ -64,7 +64,7 @@ Public Class Quamemex
         End Set
     End Property
 
-    Public Property TransactionNumber() As Integer
+    Public Property TransactionNumber() As Integer Implements IPaymentPrint.TransactionNumber
         Get
             Return Print_TransactionNumber
         End Get
@@ -73,7 +73,7 @@ Public Class Quamemex
         End Set
     End Property
 
-    Public Property TransactionSeries() As String
+    Public Property TransactionSeries() As String Implements IPaymentPrint.TransactionSeries
         Get
             Return Print_TransactionSeries
         End Get
@@ -82,7 +82,7 @@ Public Class Quamemex
         End Set
     End Property
 
-    Public Property Type() As String
+    Public Property Type() As String Implements IPaymentPrint.Type
         Get
             Return Print_Type
         End Get
@@ -91,7 +91,7 @@ Public Class Quamemex
         End Set
     End Property
 
-    Public Property FilePath() As String
+    Public Property FilePath() As String Implements IPaymentPrint.FilePath
         Get
             Return Print_FilePath
         End Get
@@ -100,7 +100,7 @@ Public Class Quamemex
         End Set
     End Property
 
-    Public Property Mode() As String
+    Public Property Mode() As String Implements IPaymentPrint.Mode
         Get
             Return Print_Mode
         End Get
