@@ -8,8 +8,13 @@ cd "$(dirname "$0")"
 root=$(pwd)
 
 if ! command -v mono >/dev/null || ! command -v fastcgi-mono-server4 >/dev/null || ! command -v nginx >/dev/null; then
-    apt-get update -qq
-    DEBIAN_FRONTEND=noninteractive apt-get install -y -qq mono-devel mono-fastcgi-server4 nginx-light >/dev/null
+    # A fresh machine may still run apt from its boot: apt-get update fails at once on a held lock, so retry.
+    for _ in $(seq 60); do
+        apt-get update -qq && DEBIAN_FRONTEND=noninteractive apt-get install -y -qq -o DPkg::Lock::Timeout=600 \
+            mono-devel mono-fastcgi-server4 nginx-light >/dev/null && break
+        sleep 10
+    done
+    command -v fastcgi-mono-server4 >/dev/null && command -v nginx >/dev/null
 fi
 
 pg_ctlcluster 15 main start >/dev/null 2>&1 || pg_ctlcluster 15 main status >/dev/null
