@@ -14,7 +14,7 @@ if ! command -v mono >/dev/null || ! command -v fastcgi-mono-server4 >/dev/null 
             mono-devel mono-fastcgi-server4 nginx-light >/dev/null && break
         sleep 10
     done
-    command -v fastcgi-mono-server4 >/dev/null && command -v nginx >/dev/null
+    command -v fastcgi-mono-server4 >/dev/null && command -v nginx >/dev/null || exit 1
 fi
 
 pg_ctlcluster 15 main start >/dev/null 2>&1 || pg_ctlcluster 15 main status >/dev/null
