@@ -60,12 +60,12 @@ CREATE TABLE IF NOT EXISTS SupplierPaymentAdjustment (
     FOREIGN KEY (StoreCode, PaymentDate, PaymentSeries, PaymentNumber) REFERENCES SupplierPayment
 );
 
--- <StoreDetails><Store .../></StoreDetails>; the brand name falls back to the store's name.
+-- <StoreDetails><Store .../></StoreDetails>; a store without a brand name has no StoreBrandName.
 CREATE OR REPLACE FUNCTION ssp_GetStoreDetails4PrintOut(p_store integer) RETURNS text
 LANGUAGE sql STABLE AS $$
     SELECT xmlelement(name "StoreDetails", xmlelement(name "Store", xmlattributes(
         s.StoreName AS "StoreName",
-        coalesce(nullif(s.StoreBrandName, ''), s.StoreName) AS "StoreBrandName",
+        s.StoreBrandName AS "StoreBrandName",
         coalesce(s.Address1, '') AS "Address1",
         coalesce(s.Address2, '') AS "Address2",
         coalesce(s.Address3, '') AS "Address3",

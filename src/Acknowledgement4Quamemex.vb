@@ -209,7 +209,7 @@ Public Class Acknowledgement4Quamemex
             'Print the Entries
             nopay = New PaymentPrintAcknowledgement4Quamemex()
 
-            If node.Attributes("StoreBrandName").Value Is Nothing = False Then
+            If node.Attributes("StoreBrandName") Is Nothing = False AndAlso node.Attributes("StoreBrandName").Value <> "" Then
                 strStoreName = node.Attributes("StoreBrandName").Value
             Else
                 strStoreName = node.Attributes("StoreName").Value
@@ -245,7 +245,7 @@ Public Class Acknowledgement4Quamemex
                 End If
             End If
             errorInt = 7
-            If node.Attributes("StoreBrandName").Value Is Nothing = False Then
+            If node.Attributes("StoreBrandName") Is Nothing = False AndAlso node.Attributes("StoreBrandName").Value <> "" Then
                 strCustomerName = node.Attributes("StoreBrandName").Value
             Else
                 ' Fallback name for the receiving party when no brand name is set, taken from

@@ -157,7 +157,7 @@ Public Class ShowPaymentPrintAcknowledgement4Quamemex
             xNodes = xDoc.DocumentElement.SelectNodes("//PaymentDetails/Detail")
             paymentprint = New PaymentPrintAcknowledgement4Quamemex()
 
-            If Not xNodeT.Attributes("StoreBrandName").Value Is Nothing Then
+            If Not xNodeT.Attributes("StoreBrandName") Is Nothing AndAlso xNodeT.Attributes("StoreBrandName").Value <> "" Then
                 voucherH = xNodeT.Attributes("StoreBrandName").Value
             Else
                 voucherH = xNodeT.Attributes("StoreName").Value
@@ -196,7 +196,7 @@ Public Class ShowPaymentPrintAcknowledgement4Quamemex
 
             uErrChk = 7
 
-            If Not xNodeT.Attributes("StoreBrandName").Value Is Nothing Then
+            If Not xNodeT.Attributes("StoreBrandName") Is Nothing AndAlso xNodeT.Attributes("StoreBrandName").Value <> "" Then
                 CellH = xNodeT.Attributes("StoreBrandName").Value
             Else
                 Dim oSetup As New Setup("SetupId=1", Con)

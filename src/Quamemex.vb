@@ -222,7 +222,7 @@ Public Class Quamemex
             detailsNodes = paymentAdjustmentsXml.DocumentElement.SelectNodes("//PaymentDetails/Detail")
             printReportObj = New PaymentPrint4Quamemex
             '*** store name
-            If Not point.Attributes("StoreBrandName").Value Is Nothing Then
+            If Not point.Attributes("StoreBrandName") Is Nothing AndAlso point.Attributes("StoreBrandName").Value <> "" Then
                 SBrandName = point.Attributes("StoreBrandName").Value
             Else
                 SBrandName = point.Attributes("StoreName").Value
@@ -284,7 +284,7 @@ Public Class Quamemex
             End If
 
             ErrChk = 7
-            If Not point.Attributes("StoreBrandName").Value Is Nothing Then
+            If Not point.Attributes("StoreBrandName") Is Nothing AndAlso point.Attributes("StoreBrandName").Value <> "" Then
                 SStoreName = point.Attributes("StoreBrandName").Value
             Else
                 setupDoc = New Data4Sql.Setup("SetupId=1", Con)

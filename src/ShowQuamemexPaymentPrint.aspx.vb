@@ -208,7 +208,7 @@ Public Class ShowPaymentPrint4Quamemex
 
             RepObj = New PaymentPrint4Quamemex
 
-            If Not (AccNode.Attributes("StoreBrandName").Value Is Nothing) Then
+            If Not (AccNode.Attributes("StoreBrandName") Is Nothing) AndAlso AccNode.Attributes("StoreBrandName").Value <> "" Then
                 strStoreBrandName = AccNode.Attributes("StoreBrandName").Value
             Else : strStoreBrandName = AccNode.Attributes("StoreName").Value
             End If
@@ -251,7 +251,7 @@ Public Class ShowPaymentPrint4Quamemex
             End If
 
             Prchk3 = 7
-            If Not (AccNode.Attributes("StoreBrandName").Value Is Nothing) Then
+            If Not (AccNode.Attributes("StoreBrandName") Is Nothing) AndAlso AccNode.Attributes("StoreBrandName").Value <> "" Then
                 strStoreBrandName = AccNode.Attributes("StoreBrandName").Value
             Else
                 Dim SetupBo As New Fennoren.Shopaid.Data4Sql.Setup("SetupId=1", Con)

@@ -62,6 +62,19 @@ Public Class PageTests
     End Sub
 
     <Theory>
+    <InlineData("ShowPaymentPrint4Quamemex.aspx", Nothing, 2)>
+    <InlineData("ShowPaymentPrint4Quamemex.aspx", "", 2)>
+    <InlineData("Print.aspx", Nothing, 1)>
+    <InlineData("Print.aspx", "", 1)>
+    Public Sub PagesNameAStoreWithoutBrandNameByItsStoreNameAndSetup(ByVal pageName As String, ByVal brandName As String, ByVal headers As Integer)
+        Payment.Store("StoreBrandName") = brandName
+        Payment.Save()
+        Dim html As String = Page(pageName, "")
+        Assert.Equal(headers, Regex.Matches(html, "<div>Fennoren Store<br/>").Count)
+        Assert.Contains("Received From the   Fennoren Cooperative", html)
+    End Sub
+
+    <Theory>
     <InlineData("ShowQuamemexPaymentPrint.aspx", "Index was outside the bounds of the array. ErrChk :   2 ErrChk : 4")>
     <InlineData("ShowPaymentPrint4Quamemex.aspx", "Index was outside the bounds of the array. ErrChk :   2")>
     <InlineData("Print.aspx", "Index was outside the bounds of the array. ErrChk :   2")>

@@ -19,6 +19,19 @@ Public Class PrintFormatTests
         Assert.Equal(String.Join(vbCrLf, "Fennoren Store", "12 Main Road,", "Chennai - 600001", "SUPPORTING VOUCHER", ""), plain.CellHeader.Text)
     End Sub
 
+    <Theory>
+    <InlineData(Nothing)>
+    <InlineData("")>
+    Public Sub StoreWithoutBrandNameIsNamedByItsStoreNameAndSetup(ByVal brandName As String)
+        Payment.Store("StoreBrandName") = brandName
+        Payment.Save()
+        Dim report As PaymentPrint4Quamemex = Payment.Format(Of Quamemex)().CreatePrint()
+        Dim acknowledgement As PaymentPrintAcknowledgement4Quamemex = report.SubrptAcc.ReportSource
+        Assert.StartsWith("Fennoren Store" & vbCrLf, report.CellHeader.Text)
+        Assert.StartsWith("Fennoren Store" & vbCrLf, acknowledgement.CellHeader.Text)
+        Assert.Equal("Received From the   Fennoren Cooperative", acknowledgement.cellCustomer.Text)
+    End Sub
+
     <Fact>
     Public Sub VoucherShowsThePaymentAndARowPerSettledInvoice()
         Payment.Save()
