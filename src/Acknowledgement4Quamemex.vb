@@ -116,7 +116,6 @@ Public Class Acknowledgement4Quamemex
 
 
     Public Function CreatePrint() As Object Implements Interfaces.IPaymentPrint.CreatePrint
-        Dim strSupplierName As String = ""
         ' Checkpoint number that is appended to the message of any exception. It shows which stage
         ' failed: 1 is connect, 2 is fetch, 3 is parse, 4 is report setup, 5 and 6 are the store
         ' header, 7 is names and payment mode, and 8 is binding.
@@ -124,15 +123,14 @@ Public Class Acknowledgement4Quamemex
         Try
             Dim xmlmainSP As System.Xml.XmlDocument
             Dim xmlstore As System.Xml.XmlDocument
-            Dim xmlVat As System.Xml.XmlDocument
+            Dim xmlAdjustments As System.Xml.XmlDocument
             Dim ds As DataSet
             Dim strCustomerName As String
-            Dim supplierCode As String
-            Dim placeName As String
-            Dim real As String
+            Dim storeXml As String
+            Dim adjustmentsXml As String
+            Dim paymentsXml As String
             Dim strStoreName As String
             Dim StoreAdd As New System.Text.StringBuilder
-            Dim StoreXDoc As New System.Xml.XmlDocument
             Dim ParamTable As New Hashtable
             ' An already open connection is reused. The Finally block closes it in every case, so
             ' the returned report relies only on the loaded DataSet.
@@ -159,55 +157,55 @@ Public Class Acknowledgement4Quamemex
             errorInt = 2
             ' Mode must hold two parts separated by "|". Part 0 goes to both helpers and part 1
             ' only to the adjustments call. A Mode without "|" fails here at checkpoint 2.
-            real = PaymentHelper.GetSupplierPayments4CopyPrint(Con, ParamTable, Print_Mode.Split(CChar("|"))(0), ActualPrecision)
-            placeName = PaymentHelper.GetSupplierPaymentAdjustments4CopyPrint(Con, ParamTable, Print_Mode.Split(CChar("|"))(0), ActualPrecision, Print_Mode.Split(CChar("|"))(1))
+            paymentsXml = PaymentHelper.GetSupplierPayments4CopyPrint(Con, ParamTable, Print_Mode.Split("|"c)(0), ActualPrecision)
+            adjustmentsXml = PaymentHelper.GetSupplierPaymentAdjustments4CopyPrint(Con, ParamTable, Print_Mode.Split("|"c)(0), ActualPrecision, Print_Mode.Split("|"c)(1))
             ' The helpers return either the XML document or error text. The root tag check tells
             ' them apart, and the error text becomes the exception message with the procedure name
             ' appended.
-            If real.Contains("<PaymentsCopy>") Then
+            If paymentsXml.Contains("<PaymentsCopy>") Then
                 xmlmainSP = New System.Xml.XmlDocument
-                xmlmainSP.LoadXml(real)
+                xmlmainSP.LoadXml(paymentsXml)
             Else
-                Throw New ApplicationException(real & " - ssp_GetSupplierPayments4CopyPrint")
+                Throw New ApplicationException(paymentsXml & " - ssp_GetSupplierPayments4CopyPrint")
             End If
 
-            If placeName.Contains("<PaymentDetails>") Then
-                xmlVat = New System.Xml.XmlDocument
-                xmlVat.LoadXml(placeName)
+            If adjustmentsXml.Contains("<PaymentDetails>") Then
+                xmlAdjustments = New System.Xml.XmlDocument
+                xmlAdjustments.LoadXml(adjustmentsXml)
             Else
-                Throw New ApplicationException(placeName & " - ssp_GetSupplierPaymentAdjustments4CopyPrint")
+                Throw New ApplicationException(adjustmentsXml & " - ssp_GetSupplierPaymentAdjustments4CopyPrint")
             End If
 
             'Load the data into the XMLDocument
 
-            supplierCode = Helper.GetResult4StoredProcedure("ssp_GetStoreDetails4PrintOut", Print_StoreCode)
-            If supplierCode.Contains("<StoreDetails>") Then
+            storeXml = Helper.GetResult4StoredProcedure("ssp_GetStoreDetails4PrintOut", Print_StoreCode)
+            If storeXml.Contains("<StoreDetails>") Then
                 xmlstore = New System.Xml.XmlDocument
-                xmlstore.LoadXml(supplierCode)
+                xmlstore.LoadXml(storeXml)
             Else
-                Throw New ApplicationException(supplierCode & " - ssp_GetStoreDetails4PrintOut")
+                Throw New ApplicationException(storeXml & " - ssp_GetStoreDetails4PrintOut")
             End If
 
 
             errorInt = 3
-            ' Only the first Payment element is used. If there is none, noSP is Nothing and
+            ' Only the first Payment element is used. If there is none, paymentNode is Nothing and
             ' reading SupplierCode fails at checkpoint 3.
-            Dim noSP As System.Xml.XmlNode = xmlmainSP.DocumentElement.SelectSingleNode("//PaymentsCopy/Payment")
+            Dim paymentNode As System.Xml.XmlNode = xmlmainSP.DocumentElement.SelectSingleNode("//PaymentsCopy/Payment")
 
-            Dim supplierCd As String = noSP.Attributes.GetNamedItem("SupplierCode").Value
+            Dim supplierCd As String = paymentNode.Attributes.GetNamedItem("SupplierCode").Value
             Dim node As System.Xml.XmlNode = xmlstore.DocumentElement.SelectSingleNode("//StoreDetails/Store")
             ' The detail rows bound to the report are read from the same adjustments XML that was
             ' checked for <PaymentDetails> above.
-            Dim stringRead As New System.IO.StringReader(placeName)
+            Dim stringRead As New System.IO.StringReader(adjustmentsXml)
             ds = New DataSet("PaymentDetail")
             ds.ReadXml(stringRead)
 
 
             errorInt = 4
-            Dim noPayment As System.Xml.XmlNodeList = xmlVat.DocumentElement.SelectNodes("//PaymentDetails/Detail")
-            Dim nopay As PaymentPrintAcknowledgement4Quamemex
+            Dim detailNodes As System.Xml.XmlNodeList = xmlAdjustments.DocumentElement.SelectNodes("//PaymentDetails/Detail")
+            Dim paymentPrint As PaymentPrintAcknowledgement4Quamemex
             'Print the Entries
-            nopay = New PaymentPrintAcknowledgement4Quamemex()
+            paymentPrint = New PaymentPrintAcknowledgement4Quamemex()
 
             If node.Attributes("StoreBrandName") Is Nothing = False AndAlso node.Attributes("StoreBrandName").Value <> "" Then
                 strStoreName = node.Attributes("StoreBrandName").Value
@@ -228,19 +226,19 @@ Public Class Acknowledgement4Quamemex
             ' a phone number, the heading follows straight after.
             If node.Attributes("LandLine").Value <> "" Then StoreAdd.Append("Phone : " + node.Attributes("LandLine").Value + vbNewLine + vbNewLine)
             StoreAdd.Append("ACKNOWLEDGEMENT" & vbNewLine)
-            nopay.CellHeader.Text = StoreAdd.ToString
+            paymentPrint.CellHeader.Text = StoreAdd.ToString
             ' The watermark needs all three: the payment's TransactionValidity is 1, store option
             ' 118 is 1, and option 119 holds non-empty text, which is printed in upper case.
-            If CDbl(noSP.Attributes.GetNamedItem("TransactionValidity").Value) = 1 Then
+            If CDbl(paymentNode.Attributes.GetNamedItem("TransactionValidity").Value) = 1 Then
                 If GetOptionValue(1, 118, Print_StoreCode, Con, Nothing) = 1 Then
-                    Dim Str As String = CStr(GetOptionValue(1, 119, Print_StoreCode, Con, Nothing))
-                    If Str <> "" Then
-                        nopay.Watermark.Text = Str.ToUpper
-                        nopay.Watermark.TextDirection = DevExpress.XtraPrinting.Drawing.DirectionMode.ForwardDiagonal
-                        nopay.Watermark.ShowBehind = True
-                        nopay.Watermark.Font = New Drawing.Font(nopay.Watermark.Font.FontFamily, 40)
-                        nopay.Watermark.TextTransparency = 2
-                        nopay.Watermark.ForeColor = Drawing.Color.Red
+                    Dim watermarkText As String = CStr(GetOptionValue(1, 119, Print_StoreCode, Con, Nothing))
+                    If watermarkText <> "" Then
+                        paymentPrint.Watermark.Text = watermarkText.ToUpper
+                        paymentPrint.Watermark.TextDirection = DevExpress.XtraPrinting.Drawing.DirectionMode.ForwardDiagonal
+                        paymentPrint.Watermark.ShowBehind = True
+                        paymentPrint.Watermark.Font = New Drawing.Font(paymentPrint.Watermark.Font.FontFamily, 40)
+                        paymentPrint.Watermark.TextTransparency = 2
+                        paymentPrint.Watermark.ForeColor = Drawing.Color.Red
                     End If
                 End If
             End If
@@ -250,43 +248,43 @@ Public Class Acknowledgement4Quamemex
             Else
                 ' Fallback name for the receiving party when no brand name is set, taken from
                 ' setup record 1.
-                Dim setu As New Shopaid.Data4Sql.Setup("SetupId=1", Con)
-                strCustomerName = setu.Information
+                Dim setupRecord As New Shopaid.Data4Sql.Setup("SetupId=1", Con)
+                strCustomerName = setupRecord.Information
             End If
 
-            nopay.cellDate.Text = "Date: " & noSP.Attributes.GetNamedItem("PaymentDate").Value
-            nopay.cellVoucherNo.Text = "Voucher No: " & noSP.Attributes.GetNamedItem("PaymentNumber").Value
-            nopay.cellRs.Text = "Rs." & noSP.Attributes.GetNamedItem("Amount").Value
+            paymentPrint.cellDate.Text = "Date: " & paymentNode.Attributes.GetNamedItem("PaymentDate").Value
+            paymentPrint.cellVoucherNo.Text = "Voucher No: " & paymentNode.Attributes.GetNamedItem("PaymentNumber").Value
+            paymentPrint.cellRs.Text = "Rs." & paymentNode.Attributes.GetNamedItem("Amount").Value
             ' The amount is passed as the text from the XML, unchanged, so the figure and the
             ' words come from the same value.
-            nopay.cellRupees.Text = "Rupess " & AmountInWords(noSP.Attributes.GetNamedItem("Amount").Value)
+            paymentPrint.cellRupees.Text = "Rupess " & AmountInWords(paymentNode.Attributes.GetNamedItem("Amount").Value)
 
-            nopay.cellTotal.Text = noSP.Attributes.GetNamedItem("Amount").Value
-            nopay.cellPaidTo.Text = "We,   " & noSP.Attributes.GetNamedItem("CustomerName").Value
-            nopay.cellCustomer.Text = "Received From the   " & strCustomerName
+            paymentPrint.cellTotal.Text = paymentNode.Attributes.GetNamedItem("Amount").Value
+            paymentPrint.cellPaidTo.Text = "We,   " & paymentNode.Attributes.GetNamedItem("CustomerName").Value
+            paymentPrint.cellCustomer.Text = "Received From the   " & strCustomerName
 
-            nopay.cellVoucherNumber.Text = noSP.Attributes.GetNamedItem("PaymentNumber").Value
+            paymentPrint.cellVoucherNumber.Text = paymentNode.Attributes.GetNamedItem("PaymentNumber").Value
             ' Cash leaves cellBank as designed. Bank gives the same text whether or not it is
             ' RTGS. CreditCard prints the card number under the cheque label.
-            If noSP.Attributes.GetNamedItem("PaymentMode").Value = "Cash" Then
-            ElseIf CDbl(noSP.Attributes.GetNamedItem("IsRTGS").Value) = 1 And noSP.Attributes.GetNamedItem("PaymentMode").Value = "Bank" Then
-                nopay.cellBank.Text = "Vide  " & noSP.Attributes.GetNamedItem("BankName").Value & " Bank     Draft/Cheque No." & noSP.Attributes.GetNamedItem("ChequeOrCreditCardNumber").Value
-            ElseIf noSP.Attributes.GetNamedItem("PaymentMode").Value = "Bank" Then
-                nopay.cellBank.Text = "Vide  " & noSP.Attributes.GetNamedItem("BankName").Value & " Bank     Draft/Cheque No." & noSP.Attributes.GetNamedItem("ChequeOrCreditCardNumber").Value
-            ElseIf noSP.Attributes.GetNamedItem("PaymentMode").Value = "CreditCard" Then
-                nopay.cellBank.Text = "Vide   Draft/Cheque No." & noSP.Attributes.GetNamedItem("ChequeOrCreditCardNumber").Value
+            If paymentNode.Attributes.GetNamedItem("PaymentMode").Value = "Cash" Then
+            ElseIf CDbl(paymentNode.Attributes.GetNamedItem("IsRTGS").Value) = 1 And paymentNode.Attributes.GetNamedItem("PaymentMode").Value = "Bank" Then
+                paymentPrint.cellBank.Text = "Vide  " & paymentNode.Attributes.GetNamedItem("BankName").Value & " Bank     Draft/Cheque No." & paymentNode.Attributes.GetNamedItem("ChequeOrCreditCardNumber").Value
+            ElseIf paymentNode.Attributes.GetNamedItem("PaymentMode").Value = "Bank" Then
+                paymentPrint.cellBank.Text = "Vide  " & paymentNode.Attributes.GetNamedItem("BankName").Value & " Bank     Draft/Cheque No." & paymentNode.Attributes.GetNamedItem("ChequeOrCreditCardNumber").Value
+            ElseIf paymentNode.Attributes.GetNamedItem("PaymentMode").Value = "CreditCard" Then
+                paymentPrint.cellBank.Text = "Vide   Draft/Cheque No." & paymentNode.Attributes.GetNamedItem("ChequeOrCreditCardNumber").Value
             End If
             errorInt = 8
-            nopay.DataSource = ds
-            nopay.DataMember = "PaymentDetail"
+            paymentPrint.DataSource = ds
+            paymentPrint.DataMember = "PaymentDetail"
 
-            nopay.cellVoucherDate.DataBindings.Add("Text", ds, "PaymentDetail.InvoiceDate")
-            nopay.cellGRNNumber.DataBindings.Add("Text", ds, "PaymentDetail.InvoiceNo")
-            nopay.cellBillDate.DataBindings.Add("Text", ds, "PaymentDetail.InvDate")
-            nopay.cellBillAmount.DataBindings.Add("Text", ds, "PaymentDetail.ActualAmount")
-            nopay.cellBillNumber.DataBindings.Add("Text", ds, "PaymentDetail.Invoice")
+            paymentPrint.cellVoucherDate.DataBindings.Add("Text", ds, "PaymentDetail.InvoiceDate")
+            paymentPrint.cellGRNNumber.DataBindings.Add("Text", ds, "PaymentDetail.InvoiceNo")
+            paymentPrint.cellBillDate.DataBindings.Add("Text", ds, "PaymentDetail.InvDate")
+            paymentPrint.cellBillAmount.DataBindings.Add("Text", ds, "PaymentDetail.ActualAmount")
+            paymentPrint.cellBillNumber.DataBindings.Add("Text", ds, "PaymentDetail.Invoice")
 
-            Return nopay
+            Return paymentPrint
 
         Catch ex As Exception
             ' Only the message and checkpoint are kept. The original exception is not passed on as
