@@ -37,11 +37,9 @@ Public Class ShowPaymentPrintAcknowledgement4Quamemex
 
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim uErrChk As UInt16 = 0
-        Dim xNode As XmlNode = Nothing
         Dim objRes As Object
         Dim xNodeT As XmlNode = Nothing
         Dim xDoc As XmlDocument = Nothing
-        Dim xDocT As XmlDocument = Nothing
         Try
             uErrChk = 1
 
@@ -75,26 +73,24 @@ Public Class ShowPaymentPrintAcknowledgement4Quamemex
 
     Public Function CreatePrint() As Object
 
-        Dim strTransType As String = ""
-        Dim xNodeT As XmlNode
-        Dim CellH As String
-        Dim voucherH As String
-        Dim xDocT As XmlDocument = New XmlDocument()
+        Dim storeNode As XmlNode
+        Dim customerName As String
+        Dim storeName As String
         Dim ds As DataSet
         Dim uErrChk As UInt16
-        Dim FnBody As String
-        Dim xDoc As XmlDocument
-        Dim StrR As String
+        Dim adjustmentsXml As String
+        Dim adjustmentsDoc As XmlDocument
+        Dim paymentsXml As String
         Dim StrStore As String
-        Dim xnoder As XmlDocument
+        Dim paymentsDoc As XmlDocument
         Dim xDocStore As XmlDocument
         Dim param As Hashtable
-        Dim xNode As XmlNode
-        Dim xNodes As XmlNodeList
+        Dim paymentNode As XmlNode
+        Dim detailNodes As XmlNodeList
         Dim sPrecision As String
         Dim paymentprint As PaymentPrintAcknowledgement4Quamemex
         Dim objStore As Store
-        Dim cs As New StringBuilder
+        Dim storeHeader As New StringBuilder
 
         Try
             param = New Hashtable()
@@ -105,7 +101,7 @@ Public Class ShowPaymentPrintAcknowledgement4Quamemex
 
             uErrChk = 1
             param = New Hashtable()
-            cs = New StringBuilder
+            storeHeader = New StringBuilder
 
             objStore = New Store("StoreCode = " & Print_StoreCode, Con)
             sPrecision = GetPrecision4FormatFnc(objStore.Precision)
@@ -116,21 +112,21 @@ Public Class ShowPaymentPrintAcknowledgement4Quamemex
             param.Add("PNumber", Print_TransactionNumber)
 
             uErrChk = 2
-            StrR = PaymentHelper.GetSupplierPayments4CopyPrint(Con, param, Print_Mode.Split("|"c)(0), sPrecision)
-            FnBody = PaymentHelper.GetSupplierPaymentAdjustments4CopyPrint(Con, param, Print_Mode.Split("|"c)(0), sPrecision, Print_Mode.Split("|"c)(1))
+            paymentsXml = PaymentHelper.GetSupplierPayments4CopyPrint(Con, param, Print_Mode.Split("|"c)(0), sPrecision)
+            adjustmentsXml = PaymentHelper.GetSupplierPaymentAdjustments4CopyPrint(Con, param, Print_Mode.Split("|"c)(0), sPrecision, Print_Mode.Split("|"c)(1))
 
-            If StrR.Contains("<PaymentsCopy>") = True Then
-                xnoder = New XmlDocument()
-                xnoder.LoadXml(StrR)
+            If paymentsXml.Contains("<PaymentsCopy>") = True Then
+                paymentsDoc = New XmlDocument()
+                paymentsDoc.LoadXml(paymentsXml)
             Else
-                Throw New ApplicationException(StrR & " - ssp_GetSupplierPayments4CopyPrint")
+                Throw New ApplicationException(paymentsXml & " - ssp_GetSupplierPayments4CopyPrint")
             End If
 
-            If FnBody.Contains("<PaymentDetails>") = True Then
-                xDoc = New XmlDocument()
-                xDoc.LoadXml(FnBody)
+            If adjustmentsXml.Contains("<PaymentDetails>") = True Then
+                adjustmentsDoc = New XmlDocument()
+                adjustmentsDoc.LoadXml(adjustmentsXml)
             Else
-                Throw New ApplicationException(FnBody & " - ssp_GetSupplierPaymentAdjustments4CopyPrint")
+                Throw New ApplicationException(adjustmentsXml & " - ssp_GetSupplierPaymentAdjustments4CopyPrint")
             End If
 
             StrStore = GetResult4StoredProcedure("ssp_GetStoreDetails4PrintOut", Print_StoreCode)
@@ -143,48 +139,48 @@ Public Class ShowPaymentPrintAcknowledgement4Quamemex
             End If
 
             uErrChk = 3
-            xNode = xnoder.DocumentElement.SelectSingleNode("//PaymentsCopy/Payment")
+            paymentNode = paymentsDoc.DocumentElement.SelectSingleNode("//PaymentsCopy/Payment")
 
-            Dim SupplierCode As String = xNode.Attributes("SupplierCode").Value
+            Dim SupplierCode As String = paymentNode.Attributes("SupplierCode").Value
 
-            xNodeT = xDocStore.DocumentElement.SelectSingleNode("//StoreDetails/Store")
+            storeNode = xDocStore.DocumentElement.SelectSingleNode("//StoreDetails/Store")
 
-            Dim reader As StringReader = New StringReader(FnBody)
+            Dim reader As StringReader = New StringReader(adjustmentsXml)
             ds = New DataSet("PaymentDetail")
             ds.ReadXml(reader)
             uErrChk = 4
 
-            xNodes = xDoc.DocumentElement.SelectNodes("//PaymentDetails/Detail")
+            detailNodes = adjustmentsDoc.DocumentElement.SelectNodes("//PaymentDetails/Detail")
             paymentprint = New PaymentPrintAcknowledgement4Quamemex()
 
-            If Not xNodeT.Attributes("StoreBrandName") Is Nothing AndAlso xNodeT.Attributes("StoreBrandName").Value <> "" Then
-                voucherH = xNodeT.Attributes("StoreBrandName").Value
+            If Not storeNode.Attributes("StoreBrandName") Is Nothing AndAlso storeNode.Attributes("StoreBrandName").Value <> "" Then
+                storeName = storeNode.Attributes("StoreBrandName").Value
             Else
-                voucherH = xNodeT.Attributes("StoreName").Value
+                storeName = storeNode.Attributes("StoreName").Value
             End If
             uErrChk = 5
 
 
-            cs.Append(voucherH & vbCrLf)
-            If xNodeT.Attributes("Address1").Value <> "" Then cs.Append(xNodeT.Attributes("Address1").Value & "," & vbCrLf)
-            If xNodeT.Attributes("Address2").Value <> "" Then cs.Append(xNodeT.Attributes("Address2").Value & "," & vbCrLf)
-            If xNodeT.Attributes("Address3").Value <> "" Then cs.Append(xNodeT.Attributes("Address3").Value & "," & vbCrLf)
+            storeHeader.Append(storeName & vbCrLf)
+            If storeNode.Attributes("Address1").Value <> "" Then storeHeader.Append(storeNode.Attributes("Address1").Value & "," & vbCrLf)
+            If storeNode.Attributes("Address2").Value <> "" Then storeHeader.Append(storeNode.Attributes("Address2").Value & "," & vbCrLf)
+            If storeNode.Attributes("Address3").Value <> "" Then storeHeader.Append(storeNode.Attributes("Address3").Value & "," & vbCrLf)
 
-            cs.Append(xNodeT.Attributes("CityName").Value & " - " & xNodeT.Attributes("Pincode").Value & vbCrLf)
-            If xNodeT.Attributes("Email").Value <> "" Then cs.Append("E-mail : " & xNodeT.Attributes("Email").Value & vbCrLf)
+            storeHeader.Append(storeNode.Attributes("CityName").Value & " - " & storeNode.Attributes("Pincode").Value & vbCrLf)
+            If storeNode.Attributes("Email").Value <> "" Then storeHeader.Append("E-mail : " & storeNode.Attributes("Email").Value & vbCrLf)
 
             uErrChk = 6
-            If xNodeT.Attributes("LandLine").Value <> "" Then cs.Append("Phone : " & xNodeT.Attributes("LandLine").Value & vbCrLf & vbCrLf)
+            If storeNode.Attributes("LandLine").Value <> "" Then storeHeader.Append("Phone : " & storeNode.Attributes("LandLine").Value & vbCrLf & vbCrLf)
 
-            cs.Append("ACKNOWLEDGEMENT" & vbCrLf)
+            storeHeader.Append("ACKNOWLEDGEMENT" & vbCrLf)
 
-            paymentprint.CellHeader.Text = cs.ToString
+            paymentprint.CellHeader.Text = storeHeader.ToString
 
-            If xNode.Attributes("TransactionValidity").Value = 1 Then
+            If paymentNode.Attributes("TransactionValidity").Value = 1 Then
                 If GetOptionValue(1, 118, Print_StoreCode, Con, Nothing) = 1 Then
-                    Dim cellH2 As String = GetOptionValue(1, 119, Print_StoreCode, Con, Nothing)
-                    If cellH2 <> "" Then
-                        paymentprint.Watermark.Text = cellH2.ToUpper
+                    Dim watermarkText As String = GetOptionValue(1, 119, Print_StoreCode, Con, Nothing)
+                    If watermarkText <> "" Then
+                        paymentprint.Watermark.Text = watermarkText.ToUpper
                         paymentprint.Watermark.TextDirection = DirectionMode.ForwardDiagonal
                         paymentprint.Watermark.ShowBehind = True
                         paymentprint.Watermark.Font = New Font(paymentprint.Watermark.Font.FontFamily, 40)
@@ -196,34 +192,34 @@ Public Class ShowPaymentPrintAcknowledgement4Quamemex
 
             uErrChk = 7
 
-            If Not xNodeT.Attributes("StoreBrandName") Is Nothing AndAlso xNodeT.Attributes("StoreBrandName").Value <> "" Then
-                CellH = xNodeT.Attributes("StoreBrandName").Value
+            If Not storeNode.Attributes("StoreBrandName") Is Nothing AndAlso storeNode.Attributes("StoreBrandName").Value <> "" Then
+                customerName = storeNode.Attributes("StoreBrandName").Value
             Else
                 Dim oSetup As New Setup("SetupId=1", Con)
-                CellH = oSetup.Information
+                customerName = oSetup.Information
             End If
 
-            paymentprint.cellDate.Text = "Date: " & xNode.Attributes("PaymentDate").Value
-            paymentprint.cellVoucherNo.Text = "Voucher No: " & xNode.Attributes("PaymentNumber").Value
+            paymentprint.cellDate.Text = "Date: " & paymentNode.Attributes("PaymentDate").Value
+            paymentprint.cellVoucherNo.Text = "Voucher No: " & paymentNode.Attributes("PaymentNumber").Value
 
-            paymentprint.cellRs.Text = "Rs." & xNode.Attributes("Amount").Value
-            paymentprint.cellRupees.Text = "Rupess " & Fennoren.Web.Help.Helper.AmountInWords(xNode.Attributes("Amount").Value)
+            paymentprint.cellRs.Text = "Rs." & paymentNode.Attributes("Amount").Value
+            paymentprint.cellRupees.Text = "Rupess " & Fennoren.Web.Help.Helper.AmountInWords(paymentNode.Attributes("Amount").Value)
 
-            paymentprint.cellTotal.Text = xNode.Attributes("Amount").Value
+            paymentprint.cellTotal.Text = paymentNode.Attributes("Amount").Value
 
-            paymentprint.cellPaidTo.Text = "We,   " & xNode.Attributes("CustomerName").Value
-            paymentprint.cellCustomer.Text = "Received From the   " & CellH
-            paymentprint.cellVoucherNumber.Text = xNode.Attributes("PaymentNumber").Value
+            paymentprint.cellPaidTo.Text = "We,   " & paymentNode.Attributes("CustomerName").Value
+            paymentprint.cellCustomer.Text = "Received From the   " & customerName
+            paymentprint.cellVoucherNumber.Text = paymentNode.Attributes("PaymentNumber").Value
 
-            If xNode.Attributes("PaymentMode").Value = "Cash" Then
+            If paymentNode.Attributes("PaymentMode").Value = "Cash" Then
 
-            ElseIf xNode.Attributes("IsRTGS").Value = 1 And xNode.Attributes("PaymentMode").Value = "Bank" Then
-                paymentprint.cellBank.Text = "Vide  " & xNode.Attributes("BankName").Value & " Bank     Draft/Cheque No." & xNode.Attributes("ChequeOrCreditCardNumber").Value
-            ElseIf xNode.Attributes("PaymentMode").Value = "Bank" Then
-                paymentprint.cellBank.Text = "Vide  " & xNode.Attributes("BankName").Value & " Bank     Draft/Cheque No." & xNode.Attributes("ChequeOrCreditCardNumber").Value
+            ElseIf paymentNode.Attributes("IsRTGS").Value = 1 And paymentNode.Attributes("PaymentMode").Value = "Bank" Then
+                paymentprint.cellBank.Text = "Vide  " & paymentNode.Attributes("BankName").Value & " Bank     Draft/Cheque No." & paymentNode.Attributes("ChequeOrCreditCardNumber").Value
+            ElseIf paymentNode.Attributes("PaymentMode").Value = "Bank" Then
+                paymentprint.cellBank.Text = "Vide  " & paymentNode.Attributes("BankName").Value & " Bank     Draft/Cheque No." & paymentNode.Attributes("ChequeOrCreditCardNumber").Value
 
-            ElseIf xNode.Attributes("PaymentMode").Value = "CreditCard" Then
-                paymentprint.cellBank.Text = "Vide   Draft/Cheque No." & xNode.Attributes("ChequeOrCreditCardNumber").Value
+            ElseIf paymentNode.Attributes("PaymentMode").Value = "CreditCard" Then
+                paymentprint.cellBank.Text = "Vide   Draft/Cheque No." & paymentNode.Attributes("ChequeOrCreditCardNumber").Value
             End If
 
             uErrChk = 8
