@@ -8,43 +8,40 @@ Partial Public Class ShowQuamemexPaymentPrint
 
     Protected Sub Page_Load(sender As Object, e As System.EventArgs) Handles Me.Load
         Dim ErrChk As Short
-        Dim GetDetailsXML As String
-        Dim Xmldoc, RetXMl1 As XmlDocument
-        Dim RetNode, PrintNode As XmlNode
+        Dim printXml As String
+        Dim Xmldoc As XmlDocument
+        Dim RetNode As XmlNode
 
-        Dim Obj As IPaymentPrint
+        Dim printFormat As IPaymentPrint
 
 
         RetNode = Nothing
         Xmldoc = Nothing
-        PrintNode = Nothing
-        RetXMl1 = Nothing
-        GetDetailsXML = Nothing
-        Xmldoc = Nothing
+        printXml = Nothing
         ErrChk = 0
         Try
 
             ErrChk = 1
-            GetDetailsXML = Request.QueryString("PrintXML")
+            printXml = Request.QueryString("PrintXML")
             Xmldoc = New XmlDocument
             Xmldoc.XmlResolver = Nothing
-            Xmldoc.LoadXml(GetDetailsXML)
+            Xmldoc.LoadXml(printXml)
 
             RetNode = Xmldoc.DocumentElement.SelectSingleNode("//Result/Output")
 
             ErrChk = 2
-            Obj = PaymentFormatFactory.PlugFormat(RetNode.Attributes("PrintFormat").Value)
-            With Obj
+            printFormat = PaymentFormatFactory.PlugFormat(RetNode.Attributes("PrintFormat").Value)
+            With printFormat
                 ErrChk = 3
                 .StoreCode = CType(RetNode.Attributes("StoreCode").Value, Integer)
                 .TerminalNumber = CType(RetNode.Attributes("TerminalNumber").Value, Integer)
                 .TransactionDate = CType(RetNode.Attributes("TransDate").Value, Date)
                 .TransactionNumber = CType(RetNode.Attributes("TransactionNumber").Value, Integer)
-                .TransactionSeries = CType(RetNode.Attributes("TransSeries").Value, String)
+                .TransactionSeries = RetNode.Attributes("TransSeries").Value
 
                 .FilePath = Server.MapPath("shopaid\billpages\bills\" & Fennoren.Web.Help.Helper.GetParentFolderName & "\" & RetNode.Attributes("StoreCode").Value)
-                .Mode = CType(RetNode.Attributes("Mode").Value, String)
-                .Type = CType(RetNode.Attributes("Type").Value, String)
+                .Mode = RetNode.Attributes("Mode").Value
+                .Type = RetNode.Attributes("Type").Value
 
                 ErrChk = 4
                 rptViewer.Report = CType(.CreatePrint(), DevExpress.XtraReports.UI.XtraReport)
@@ -53,7 +50,7 @@ Partial Public Class ShowQuamemexPaymentPrint
             rptViewer.Visible = False
             rptToolbar.Visible = False
             Reporttoolbar1.Visible = False
-            lblResult.InnerText = ex.Message + " ErrChk : " & CType(ErrChk, String)
+            lblResult.InnerText = ex.Message + " ErrChk : " & ErrChk
         End Try
 
 
@@ -94,26 +91,26 @@ Public Class ShowPaymentPrint4Quamemex
 
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim ErrChk As UInt16 = 0
-        Dim RetCode As Object
+        Dim reportObject As Object
         Dim Xmldoc As XmlDocument = Nothing
         Dim RetNode As XmlNode = Nothing
 
 
         Try
             ErrChk = 1
-            Dim Pdetails As String = Request.QueryString("PrintXML")
+            Dim printXml As String = Request.QueryString("PrintXML")
             Xmldoc = New XmlDocument
             Xmldoc.XmlResolver = Nothing
-            Xmldoc.LoadXml(Pdetails)
+            Xmldoc.LoadXml(printXml)
             RetNode = Xmldoc.DocumentElement.SelectSingleNode("//Result/Output")
             Print_StoreCode = CType(RetNode.Attributes("StoreCode").Value, Integer)
             Print_TransactionDate = CType(RetNode.Attributes("TransDate").Value, Date)
-            Print_TransactionSeries = CType(RetNode.Attributes("TransSeries").Value, String)
+            Print_TransactionSeries = RetNode.Attributes("TransSeries").Value
             Print_TransactionNumber = CType(RetNode.Attributes("TransactionNumber").Value, Integer)
-            Print_Mode = CType(RetNode.Attributes("Mode").Value, String)
-            RetCode = CreatePrint()
+            Print_Mode = RetNode.Attributes("Mode").Value
+            reportObject = CreatePrint()
 
-            rptViewer.Report = CType(RetCode, DevExpress.XtraReports.UI.XtraReport)
+            rptViewer.Report = CType(reportObject, DevExpress.XtraReports.UI.XtraReport)
         Catch ex As Exception
             rptToolbar.Visible = False
             rptViewer.Visible = False
@@ -126,14 +123,14 @@ Public Class ShowPaymentPrint4Quamemex
 
     End Sub
     Public Function CreatePrint()
-        Dim Prchk3 As UInt16
+        Dim ErrChk As UInt16
         Dim storeXML As String
-        Dim xmlFromSP As String = ""
-        Dim xmlFromSP4Acc As String
-        Dim BestXMLDoc, BestXMLDoc4PaymentAdj As XmlDocument
+        Dim paymentsXml As String = ""
+        Dim adjustmentsXml As String
+        Dim paymentsDoc, adjustmentsDoc As XmlDocument
         Dim DS1 As DataSet
-        Dim RetNodeAdj As XmlNode
-        Dim OutNodeList As XmlNodeList
+        Dim paymentNode As XmlNode
+        Dim detailNodes As XmlNodeList
         Dim RepObj As PaymentPrint4Quamemex
         Dim StoreBo As Fennoren.Shopaid.Data4Sql.Store
         Dim RetPrecisionStr, sSupplierCodeInAS400, sWaterMark As String
@@ -141,11 +138,11 @@ Public Class ShowPaymentPrint4Quamemex
         Dim Output4Acc As Acknowledgement4Quamemex
         Dim sr As System.IO.StringReader
         Dim sb4Store As System.Text.StringBuilder
-        Dim AccNode As XmlNode
+        Dim storeNode As XmlNode
         Dim ParamTable As Hashtable
 
 
-        Dim BestXMLDoc4SupplierPmts As New XmlDocument
+        Dim storeDoc As New XmlDocument
         sb4Store = New System.Text.StringBuilder
         Output4Acc = New Acknowledgement4Quamemex
 
@@ -154,12 +151,12 @@ Public Class ShowPaymentPrint4Quamemex
 
             ParamTable = New Hashtable
 
-            Con = CType(Fennoren.Web.Help.Helper.GetConnection(), System.Data.Common.DbConnection)
+            Con = Fennoren.Web.Help.Helper.GetConnection()
             If Con.State <> ConnectionState.Open Then
                 Con.Open()
             End If
 
-            Prchk3 = 1
+            ErrChk = 1
             ParamTable = New Hashtable
             sb4Store = New System.Text.StringBuilder
             StoreBo = New Fennoren.Shopaid.Data4Sql.Store("StoreCode = " & Print_StoreCode, Con)
@@ -168,74 +165,74 @@ Public Class ShowPaymentPrint4Quamemex
             ParamTable.Add("SCode", Print_StoreCode)
             ParamTable.Add("PSeries", Print_TransactionSeries)
             ParamTable.Add("PNumber", Print_TransactionNumber)
-            Prchk3 = 2
+            ErrChk = 2
 
-            xmlFromSP = Fennoren.Web.Util4PaymentPrint.PaymentHelper.GetSupplierPayments4CopyPrint(Con, ParamTable, Print_Mode.Split("|"c)(0), RetPrecisionStr)
-            xmlFromSP4Acc = Fennoren.Web.Util4PaymentPrint.PaymentHelper.GetSupplierPaymentAdjustments4CopyPrint(Con, ParamTable, Print_Mode.Split("|"c)(0), RetPrecisionStr, Print_Mode.Split("|"c)(1))
+            paymentsXml = Fennoren.Web.Util4PaymentPrint.PaymentHelper.GetSupplierPayments4CopyPrint(Con, ParamTable, Print_Mode.Split("|"c)(0), RetPrecisionStr)
+            adjustmentsXml = Fennoren.Web.Util4PaymentPrint.PaymentHelper.GetSupplierPaymentAdjustments4CopyPrint(Con, ParamTable, Print_Mode.Split("|"c)(0), RetPrecisionStr, Print_Mode.Split("|"c)(1))
 
-            If xmlFromSP.Contains("<PaymentsCopy>") Then
-                BestXMLDoc = New XmlDocument
-                BestXMLDoc.LoadXml(xmlFromSP)
-            Else : Throw New ApplicationException(xmlFromSP & " - ssp_GetSupplierPayments4CopyPrint")
+            If paymentsXml.Contains("<PaymentsCopy>") Then
+                paymentsDoc = New XmlDocument
+                paymentsDoc.LoadXml(paymentsXml)
+            Else : Throw New ApplicationException(paymentsXml & " - ssp_GetSupplierPayments4CopyPrint")
             End If
-            If xmlFromSP4Acc.Contains("<PaymentDetails>") Then
-                BestXMLDoc4PaymentAdj = New XmlDocument
-                BestXMLDoc4PaymentAdj.LoadXml(xmlFromSP4Acc)
-            Else : Throw New ApplicationException(xmlFromSP4Acc & " - ssp_GetSupplierPaymentAdjustments4CopyPrint")
+            If adjustmentsXml.Contains("<PaymentDetails>") Then
+                adjustmentsDoc = New XmlDocument
+                adjustmentsDoc.LoadXml(adjustmentsXml)
+            Else : Throw New ApplicationException(adjustmentsXml & " - ssp_GetSupplierPaymentAdjustments4CopyPrint")
             End If
 
             storeXML = Fennoren.Web.Help.Helper.GetResult4StoredProcedure("ssp_GetStoreDetails4PrintOut", CStr(Print_StoreCode))
             If storeXML.Contains("<StoreDetails>") Then
 
-                BestXMLDoc4SupplierPmts = New XmlDocument
-                BestXMLDoc4SupplierPmts.LoadXml(storeXML)
+                storeDoc = New XmlDocument
+                storeDoc.LoadXml(storeXML)
             Else : Throw New ApplicationException(storeXML & " - ssp_GetStoreDetails4PrintOut")
             End If
 
-            Prchk3 = 3
+            ErrChk = 3
 
-            RetNodeAdj = BestXMLDoc.DocumentElement.SelectSingleNode("//PaymentsCopy/Payment")
-            sSupplierCodeInAS400 = RetNodeAdj.Attributes("SupplierCode").Value
+            paymentNode = paymentsDoc.DocumentElement.SelectSingleNode("//PaymentsCopy/Payment")
+            sSupplierCodeInAS400 = paymentNode.Attributes("SupplierCode").Value
 
-            AccNode = BestXMLDoc4SupplierPmts.DocumentElement.SelectSingleNode("//StoreDetails/Store")
+            storeNode = storeDoc.DocumentElement.SelectSingleNode("//StoreDetails/Store")
             ' For Detail Entry XML
 
-            sr = New System.IO.StringReader(xmlFromSP4Acc)
+            sr = New System.IO.StringReader(adjustmentsXml)
             DS1 = New DataSet("PaymentDetail")
             DS1.ReadXml(sr)
-            Prchk3 = 4
-            OutNodeList = BestXMLDoc4PaymentAdj.DocumentElement.SelectNodes("//PaymentDetails/Detail")
+            ErrChk = 4
+            detailNodes = adjustmentsDoc.DocumentElement.SelectNodes("//PaymentDetails/Detail")
 
             RepObj = New PaymentPrint4Quamemex
 
-            If Not (AccNode.Attributes("StoreBrandName") Is Nothing) AndAlso AccNode.Attributes("StoreBrandName").Value <> "" Then
-                strStoreBrandName = AccNode.Attributes("StoreBrandName").Value
-            Else : strStoreBrandName = AccNode.Attributes("StoreName").Value
+            If Not (storeNode.Attributes("StoreBrandName") Is Nothing) AndAlso storeNode.Attributes("StoreBrandName").Value <> "" Then
+                strStoreBrandName = storeNode.Attributes("StoreBrandName").Value
+            Else : strStoreBrandName = storeNode.Attributes("StoreName").Value
             End If
 
-            Prchk3 = 5
+            ErrChk = 5
             sb4Store.Append(strStoreBrandName & vbCrLf)
 
-            If AccNode.Attributes("Address1").Value <> "" Then
-                sb4Store.Append(AccNode.Attributes("Address1").Value & "," & vbCrLf)
+            If storeNode.Attributes("Address1").Value <> "" Then
+                sb4Store.Append(storeNode.Attributes("Address1").Value & "," & vbCrLf)
             End If
-            If AccNode.Attributes("Address2").Value <> "" Then
-                sb4Store.Append(AccNode.Attributes("Address2").Value & "," & vbCrLf)
+            If storeNode.Attributes("Address2").Value <> "" Then
+                sb4Store.Append(storeNode.Attributes("Address2").Value & "," & vbCrLf)
             End If
-            If AccNode.Attributes("Address3").Value <> "" Then
-                sb4Store.Append(AccNode.Attributes("Address3").Value & "," & vbCrLf)
+            If storeNode.Attributes("Address3").Value <> "" Then
+                sb4Store.Append(storeNode.Attributes("Address3").Value & "," & vbCrLf)
             End If
-            sb4Store.Append(AccNode.Attributes("CityName").Value + " - " + AccNode.Attributes("Pincode").Value & vbCrLf)
-            If AccNode.Attributes("Email").Value <> "" Then
-                sb4Store.Append("E-mail : " & AccNode.Attributes("Email").Value & vbCrLf)
+            sb4Store.Append(storeNode.Attributes("CityName").Value + " - " + storeNode.Attributes("Pincode").Value & vbCrLf)
+            If storeNode.Attributes("Email").Value <> "" Then
+                sb4Store.Append("E-mail : " & storeNode.Attributes("Email").Value & vbCrLf)
             End If
-            Prchk3 = 6
-            If AccNode.Attributes("LandLine").Value <> "" Then
-                sb4Store.Append("Phone : " & AccNode.Attributes("LandLine").Value & vbCrLf & vbCrLf)
+            ErrChk = 6
+            If storeNode.Attributes("LandLine").Value <> "" Then
+                sb4Store.Append("Phone : " & storeNode.Attributes("LandLine").Value & vbCrLf & vbCrLf)
             End If
             sb4Store.Append("SUPPORTING VOUCHER" & vbCrLf)
             RepObj.CellHeader.Text = sb4Store.ToString
-            If (CDbl(RetNodeAdj.Attributes("TransactionValidity").Value) = 1) Then
+            If (CDbl(paymentNode.Attributes("TransactionValidity").Value) = 1) Then
                 If Fennoren.Web.Help.Helper.GetOptionValue(1, 118, Print_StoreCode, Con, Nothing) = 1 Then
                     sWaterMark = CType(Fennoren.Web.Help.Helper.GetOptionValue(1, 119, Print_StoreCode, Con, Nothing), String)
                     If sWaterMark <> "" Then
@@ -250,40 +247,40 @@ Public Class ShowPaymentPrint4Quamemex
 
             End If
 
-            Prchk3 = 7
-            If Not (AccNode.Attributes("StoreBrandName") Is Nothing) AndAlso AccNode.Attributes("StoreBrandName").Value <> "" Then
-                strStoreBrandName = AccNode.Attributes("StoreBrandName").Value
+            ErrChk = 7
+            If Not (storeNode.Attributes("StoreBrandName") Is Nothing) AndAlso storeNode.Attributes("StoreBrandName").Value <> "" Then
+                strStoreBrandName = storeNode.Attributes("StoreBrandName").Value
             Else
                 Dim SetupBo As New Fennoren.Shopaid.Data4Sql.Setup("SetupId=1", Con)
                 strStoreBrandName = SetupBo.Information
             End If
 
-            RepObj.cellDate.Text = "Date: " + RetNodeAdj.Attributes("PaymentDate").Value
-            RepObj.cellVoucherNo.Text = "Voucher No: " + RetNodeAdj.Attributes("PaymentNumber").Value
-            RepObj.cellRs.Text = "Rs." + RetNodeAdj.Attributes("Amount").Value
-            RepObj.cellRupees.Text = "Rupess " + Fennoren.Web.Help.Helper.AmountInWords(RetNodeAdj.Attributes("Amount").Value)
-            RepObj.cellTotal.Text = RetNodeAdj.Attributes("Amount").Value
-            RepObj.cellTotalAmount.Text = "Passed for Rs.    " + RetNodeAdj.Attributes("Amount").Value
-            RepObj.cellPaidTo.Text = "Paid To: " + RetNodeAdj.Attributes("CustomerName").Value
-            RepObj.cellVoucherNumber.Text = RetNodeAdj.Attributes("PaymentNumber").Value
+            RepObj.cellDate.Text = "Date: " + paymentNode.Attributes("PaymentDate").Value
+            RepObj.cellVoucherNo.Text = "Voucher No: " + paymentNode.Attributes("PaymentNumber").Value
+            RepObj.cellRs.Text = "Rs." + paymentNode.Attributes("Amount").Value
+            RepObj.cellRupees.Text = "Rupess " + Fennoren.Web.Help.Helper.AmountInWords(paymentNode.Attributes("Amount").Value)
+            RepObj.cellTotal.Text = paymentNode.Attributes("Amount").Value
+            RepObj.cellTotalAmount.Text = "Passed for Rs.    " + paymentNode.Attributes("Amount").Value
+            RepObj.cellPaidTo.Text = "Paid To: " + paymentNode.Attributes("CustomerName").Value
+            RepObj.cellVoucherNumber.Text = paymentNode.Attributes("PaymentNumber").Value
 
             'payment mode and bank 
-            If RetNodeAdj.Attributes("PaymentMode").Value = "Cash" Then
+            If paymentNode.Attributes("PaymentMode").Value = "Cash" Then
             Else
-                If CDbl(RetNodeAdj.Attributes("IsRTGS").Value) = 1 And RetNodeAdj.Attributes("PaymentMode").Value = "Bank" Then
-                    RepObj.cellBank.Text = "Vide  " + RetNodeAdj.Attributes("BankName").Value + " Bank     " + "Draft/Cheque No." + RetNodeAdj.Attributes("ChequeOrCreditCardNumber").Value
+                If CDbl(paymentNode.Attributes("IsRTGS").Value) = 1 And paymentNode.Attributes("PaymentMode").Value = "Bank" Then
+                    RepObj.cellBank.Text = "Vide  " + paymentNode.Attributes("BankName").Value + " Bank     " + "Draft/Cheque No." + paymentNode.Attributes("ChequeOrCreditCardNumber").Value
                 Else
-                    If RetNodeAdj.Attributes("PaymentMode").Value = "Bank" Then
-                        RepObj.cellBank.Text = "Vide  " + RetNodeAdj.Attributes("BankName").Value + " Bank     " + "Draft/Cheque No." + RetNodeAdj.Attributes("ChequeOrCreditCardNumber").Value
+                    If paymentNode.Attributes("PaymentMode").Value = "Bank" Then
+                        RepObj.cellBank.Text = "Vide  " + paymentNode.Attributes("BankName").Value + " Bank     " + "Draft/Cheque No." + paymentNode.Attributes("ChequeOrCreditCardNumber").Value
                     Else
-                        If RetNodeAdj.Attributes("PaymentMode").Value = "CreditCard" Then
-                            RepObj.cellBank.Text = "Vide   " + "Draft/Cheque No." + RetNodeAdj.Attributes("ChequeOrCreditCardNumber").Value
+                        If paymentNode.Attributes("PaymentMode").Value = "CreditCard" Then
+                            RepObj.cellBank.Text = "Vide   " + "Draft/Cheque No." + paymentNode.Attributes("ChequeOrCreditCardNumber").Value
                         End If
                     End If
                 End If
             End If
 
-            Prchk3 = 8
+            ErrChk = 8
             RepObj.DataSource = DS1
             RepObj.DataMember = "PaymentDetail"
 
@@ -302,7 +299,7 @@ Public Class ShowPaymentPrint4Quamemex
             RepObj.Name = Print_TransactionSeries & Print_TransactionNumber
             Return RepObj
         Catch ex As Exception
-            Throw New ApplicationException(ex.Message & " ErrChk :   " & Prchk3)
+            Throw New ApplicationException(ex.Message & " ErrChk :   " & ErrChk)
         Finally
             If Not Con Is Nothing Then
                 Con.Close()
