@@ -139,13 +139,12 @@ Public Class Quamemex
         Dim objStore As Data4Sql.Store
         Dim strReader As IO.StringReader
         Dim str As Text.StringBuilder
-        Dim point As XmlNode
+        Dim storeNode As XmlNode
         Dim strVoucherWatermark As String
-        Dim setupDetails As XmlDocument = New XmlDocument
         Dim setupDoc As Data4Sql.Setup
         str = New Text.StringBuilder
-        Dim Acknowlegdment As Acknowledgement4Quamemex
-        Acknowlegdment = New Acknowledgement4Quamemex
+        Dim acknowledgement As Acknowledgement4Quamemex
+        acknowledgement = New Acknowledgement4Quamemex
 
         Try
             hTable = New Collections.Hashtable
@@ -211,9 +210,9 @@ Public Class Quamemex
             paymentNode = paymentXml.DocumentElement.SelectSingleNode("//PaymentsCopy/Payment")
             supplier = paymentNode.Attributes("SupplierCode").Value
             'CreatePaymentsDS(create dataset)
-            point = storeDetailsDoc.DocumentElement.SelectSingleNode("//StoreDetails/Store")
+            storeNode = storeDetailsDoc.DocumentElement.SelectSingleNode("//StoreDetails/Store")
             ' The dataset is read from the raw adjustments string, not from the parsed document.
-            ' The table name bound at 295–301 has to match what this XML produces.
+            ' The table name bound at stage 8 has to match what this XML produces.
             strReader = New IO.StringReader(paymentAdjustmentXml)
             PaymentDS = New DataSet("PaymentDetail")
             PaymentDS.ReadXml(strReader)
@@ -222,10 +221,10 @@ Public Class Quamemex
             detailsNodes = paymentAdjustmentsXml.DocumentElement.SelectNodes("//PaymentDetails/Detail")
             printReportObj = New PaymentPrint4Quamemex
             '*** store name
-            If Not point.Attributes("StoreBrandName") Is Nothing AndAlso point.Attributes("StoreBrandName").Value <> "" Then
-                SBrandName = point.Attributes("StoreBrandName").Value
+            If Not storeNode.Attributes("StoreBrandName") Is Nothing AndAlso storeNode.Attributes("StoreBrandName").Value <> "" Then
+                SBrandName = storeNode.Attributes("StoreBrandName").Value
             Else
-                SBrandName = point.Attributes("StoreName").Value
+                SBrandName = storeNode.Attributes("StoreName").Value
             End If
             ErrChk = 5
 
@@ -235,31 +234,31 @@ Public Class Quamemex
             ' before the title.
             str.Append(SBrandName & vbCrLf)
             '**** address 1
-            If point.Attributes("Address1").Value <> "" Then
-                str.Append(point.Attributes("Address1").Value & "," & vbCrLf)
+            If storeNode.Attributes("Address1").Value <> "" Then
+                str.Append(storeNode.Attributes("Address1").Value & "," & vbCrLf)
             End If
             '*** address 2
-            If point.Attributes("Address2").Value <> "" Then
-                str.Append(point.Attributes("Address2").Value & "," & vbCrLf)
+            If storeNode.Attributes("Address2").Value <> "" Then
+                str.Append(storeNode.Attributes("Address2").Value & "," & vbCrLf)
             End If
 
             ' address 3
-            If point.Attributes("Address3").Value <> "" Then
-                str.Append(point.Attributes("Address3").Value & "," & vbCrLf)
+            If storeNode.Attributes("Address3").Value <> "" Then
+                str.Append(storeNode.Attributes("Address3").Value & "," & vbCrLf)
             End If
             '** city name and pincode
-            str.Append(point.Attributes("CityName").Value & " - " & point.Attributes("Pincode").Value & vbCrLf)
+            str.Append(storeNode.Attributes("CityName").Value & " - " & storeNode.Attributes("Pincode").Value & vbCrLf)
 
             '** e mail
-            If point.Attributes("Email").Value <> "" Then
-                str.Append("E-mail : " & point.Attributes("Email").Value & vbCrLf)
+            If storeNode.Attributes("Email").Value <> "" Then
+                str.Append("E-mail : " & storeNode.Attributes("Email").Value & vbCrLf)
             End If
 
             'phone
 
             ErrChk = 6
-            If point.Attributes("LandLine").Value <> "" Then
-                str.Append("Phone : " & point.Attributes("LandLine").Value & vbCrLf & vbCrLf)
+            If storeNode.Attributes("LandLine").Value <> "" Then
+                str.Append("Phone : " & storeNode.Attributes("LandLine").Value & vbCrLf & vbCrLf)
             End If
 
             str.Append("SUPPORTING VOUCHER" & vbCrLf)
@@ -284,8 +283,8 @@ Public Class Quamemex
             End If
 
             ErrChk = 7
-            If Not point.Attributes("StoreBrandName") Is Nothing AndAlso point.Attributes("StoreBrandName").Value <> "" Then
-                SStoreName = point.Attributes("StoreBrandName").Value
+            If Not storeNode.Attributes("StoreBrandName") Is Nothing AndAlso storeNode.Attributes("StoreBrandName").Value <> "" Then
+                SStoreName = storeNode.Attributes("StoreBrandName").Value
             Else
                 setupDoc = New Data4Sql.Setup("SetupId=1", Con)
                 SStoreName = setupDoc.Information
@@ -332,15 +331,15 @@ Public Class Quamemex
 
             ' The acknowledgement sub-report is keyed by the same transaction and Mode, so it
             ' describes the same payment.
-            Acknowlegdment.TransactionDate = Print_TransactionDate
-            Acknowlegdment.TransactionNumber = Print_TransactionNumber
-            Acknowlegdment.TransactionSeries = Print_TransactionSeries
-            Acknowlegdment.StoreCode = Print_StoreCode
-            Acknowlegdment.Mode = Print_Mode
+            acknowledgement.TransactionDate = Print_TransactionDate
+            acknowledgement.TransactionNumber = Print_TransactionNumber
+            acknowledgement.TransactionSeries = Print_TransactionSeries
+            acknowledgement.StoreCode = Print_StoreCode
+            acknowledgement.Mode = Print_Mode
 
             ' CreatePrint runs here before Finally. Its own failures surface inside this Catch
             ' with ErrChk 8.
-            printReportObj.SubrptAcc.ReportSource = Acknowlegdment.CreatePrint
+            printReportObj.SubrptAcc.ReportSource = acknowledgement.CreatePrint
 
 
             ' The name joins series, number and date with no separators. For example, series "A"
